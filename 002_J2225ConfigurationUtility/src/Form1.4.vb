@@ -224,8 +224,7 @@ Partial Public Class Form1
         Dim iindex As Byte
 
         Dim msg1 As String
-        Dim a As Byte = 1
-        ' Reads exactly nine lines in this section, whatever keys they hold.
+        ' Reads the key=value lines up to and including the delay line, which ends them.
         Do
 
             indata = infile.ReadLine()
@@ -306,14 +305,13 @@ Partial Public Class Form1
                     If msg1 = "" Then
 
                     ElseIf msg1 = "DimTimeout" Then
-                        DimTimeout = CInt(indata)
+                        DimTimeout = CInt(Mid(indata, iindex + 2))
                     ElseIf msg1 = "Brightness" Then
-                        PWM_Duty = CInt(indata)
+                        PWM_Duty = CInt(Mid(indata, iindex + 2))
                     End If
 
             End Select
-            a += 1
-        Loop Until a > 9
+        Loop Until msg1 = "delay"
 
 
         MsrDataPreamble.Text = infile.ReadLine()
@@ -362,8 +360,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The emulation line is written before the text fields so that loading, which resets the
-    ''' fields when the mode changes, reads them in afterwards.
+    ''' The emulation line is written first so that loading, which resets the other settings and
+    ''' the fields when the mode changes, reads them in afterwards. The delay line ends the
+    ''' key=value lines.
     ''' </summary>
     Private Sub SavetoFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToFile.Click
         Dim iarray As New ArrayList
@@ -371,6 +370,11 @@ Partial Public Class Form1
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
+        End If
+        If Normal.Checked = True Then
+            iarray.Add("emulation=normal")
+        Else
+            iarray.Add("emulation=opos")
         End If
         If ErrBeepOn.Checked = True Then
             iarray.Add("errbeep=yes")
@@ -381,11 +385,6 @@ Partial Public Class Form1
             iarray.Add("beep=yes")
         Else
             iarray.Add("beep=no")
-        End If
-        If Normal.Checked = True Then
-            iarray.Add("emulation=normal")
-        Else
-            iarray.Add("emulation=opos")
         End If
         If LRC.Checked = True Then
             iarray.Add("sendlrc=yes")
@@ -412,9 +411,9 @@ Partial Public Class Form1
         Else
             iarray.Add("track3enable=no")
         End If
+        iarray.Add("DimTimeout=" & DimTimeout)
+        iarray.Add("Brightness=" & PWM_Duty)
         iarray.Add("delay=" & Delay.SelectedIndex)
-        iarray.Add(DimTimeout)
-        iarray.Add(PWM_Duty)
         ' Text fields are saved as typed, in caret notation, and converted only when written to
         ' the reader.
         iarray.Add(MsrDataPreamble.Text)

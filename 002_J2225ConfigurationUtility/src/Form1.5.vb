@@ -100,10 +100,10 @@ Partial Public Class Form1
 
         PWM_Duty = ReadEEProm(143, 1)
         DimTimeout = ReadEEProm(144, 1)
-        HourCount <<= (8 + CInt(ReadEEProm(148, 1)))
-        HourCount <<= (8 + CInt(ReadEEProm(147, 1)))
-        HourCount <<= (8 + CInt(ReadEEProm(146, 1)))
-        HourCount += ReadEEProm(145, 1)
+        HourCount = ReadEEProm(148, 1)
+        HourCount = (HourCount << 8) + ReadEEProm(147, 1)
+        HourCount = (HourCount << 8) + ReadEEProm(146, 1)
+        HourCount = (HourCount << 8) + ReadEEProm(145, 1)
         MinuteCount = ReadEEProm(149, 1)
 
         ' This is a two-byte little-endian counter with the high byte at 151. For example,
@@ -303,6 +303,14 @@ Partial Public Class Form1
         Else
             Label17.Show()
         End If
+    End Sub
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+        Me.Enabled = False
+        SetProgramMode()
+        ProgramEEProm()
+        VerifyEEProm()
+        ResetProgramMode()
+        Me.Enabled = True
     End Sub
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ' Each fuse write gets its own program-mode session. The re-read afterwards confirms the

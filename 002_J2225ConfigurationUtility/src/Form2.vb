@@ -548,13 +548,13 @@ Public Class Form2
             Select Case x
                 Case 4 To 6, 16, 17, 41, 43 To 46, 48 To 50, 52, 53
                     Me.Controls.Item(x).enabled = False
-                    Me.Controls.Item(Math.Abs(x - bi)).text = ControlString(x)
+                    Me.Controls.Item(x).text = ControlString(x)
                 Case 0 To 3, 14, 15, 40
                     Me.Controls.Item(x).enabled = True
                 Case Else
-                    Me.Controls.Item(Math.Abs(x - bi)).text = ControlString(x)
-                    Me.Controls.Item(Math.Abs(x - bi)).font = buttonfontcontrol
-                    Me.Controls.Item(Math.Abs(x - bi)).Enabled = True
+                    Me.Controls.Item(x).text = ControlString(x)
+                    Me.Controls.Item(x).font = buttonfontcontrol
+                    Me.Controls.Item(x).Enabled = True
             End Select
         Next
     End Sub
@@ -663,6 +663,9 @@ Public Class Form2
         ExitForm2()
     End Sub
     Public Sub ExitForm2()
+        tb1.Text = ""
+        Me.Hide()
+        Form1.Enabled = True
     End Sub
 
 End Class
