@@ -180,7 +180,7 @@ Partial Class FormKeyPad2
         '
         'KeyCancel
         '
-        Me.KeyCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.KeyCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.KeyCancel.Location = New System.Drawing.Point(240, 85)
         Me.KeyCancel.Name = "KeyCancel"
         Me.KeyCancel.Size = New System.Drawing.Size(72, 126)
@@ -191,7 +191,7 @@ Partial Class FormKeyPad2
         '
         'KeyEnter
         '
-        Me.KeyEnter.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.KeyEnter.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.KeyEnter.Location = New System.Drawing.Point(240, 217)
         Me.KeyEnter.Name = "KeyEnter"
         Me.KeyEnter.Size = New System.Drawing.Size(72, 126)
@@ -203,10 +203,9 @@ Partial Class FormKeyPad2
         'FormKeyPad2
         '
         Me.AcceptButton = Me.KeyEnter
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.KeyCancel
-        Me.ClientSize = New System.Drawing.Size(324, 355)
+        Me.ClientSize = New System.Drawing.Size(324, 385)
         Me.ControlBox = False
         Me.Controls.Add(Me.KeyEnter)
         Me.Controls.Add(Me.KeyCancel)
