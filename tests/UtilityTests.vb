@@ -287,9 +287,11 @@ Public Class UtilityTests
     Public Sub EepromIsProgrammedFromTheImageAndVerified()
         SetEeprom(143, 1)
         SetEeprom(150, 0)
+        Dim firmware = Main.Label1.Text
         Dim messages = CountMessages()
         Click(4, Main.Button10)
         Assert.That(messages(), [Is].EqualTo(0), "verify errors")
+        Assert.That(Main.Label1.Text, [Is].EqualTo(firmware), "the progress panel, not the firmware text, tells the steps")
         Assert.That(Eeprom(143), [Is].EqualTo(10))
         Assert.That(Eeprom(150), [Is].EqualTo(12))
         Assert.That(Main.Enabled, [Is].True)

@@ -40,7 +40,7 @@ Module Module3
 
         Dim index As Integer = 0, value As Integer, data As Byte
         Dim bprog As Byte = 0, count As Integer = 0
-        Form1.Label1.Text = "Writing EEprom Memory"
+        Form1.Label2.Text = "Writing EEprom Memory"
         Application.DoEvents()
         Form1.Panel1.Show()
         Form1.Panel1.BringToFront()
@@ -93,7 +93,7 @@ Module Module3
         Dim delay1, delay2, y As Integer, [type] As Byte
         x1 = 0
         Form1.ProgressBar1.Value = 0
-        Form1.Label1.Text = "Verifying EEprom Memory"
+        Form1.Label2.Text = "Verifying EEprom Memory"
         For Each data In EEPromData
 
             laddress = (address And &HFF)
