@@ -5,6 +5,7 @@ Public Class MouseHook
     Public Event MouseMove As MouseEventHandler
     Private WithEvents Poll As New Timer With {.Interval = 20}
     Private lastX, lastY As Integer, lastMask As UInteger
+    Private Shared ReadOnly Buttons() As MouseButtons = {MouseButtons.Left, MouseButtons.Middle, MouseButtons.Right}
 
     Public Sub Start()
         Query(lastX, lastY, lastMask)
@@ -21,9 +22,8 @@ Public Class MouseHook
         Query(x, y, mask)
         ' Button1Mask to Button3Mask are bits 8 to 10 of the pointer state.
         Dim pressed As UInteger = mask And Not lastMask
-        Dim buttons() As MouseButtons = {MouseButtons.Left, MouseButtons.Middle, MouseButtons.Right}
         For i As Integer = 0 To 2
-            If (pressed And (&H100UI << i)) <> 0 Then RaiseEvent MouseDown(Me, New MouseEventArgs(buttons(i), 1, x, y, 0))
+            If (pressed And (&H100UI << i)) <> 0 Then RaiseEvent MouseDown(Me, New MouseEventArgs(Buttons(i), 1, x, y, 0))
         Next
         If x <> lastX OrElse y <> lastY Then RaiseEvent MouseMove(Me, New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
         lastX = x : lastY = y : lastMask = mask
