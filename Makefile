@@ -17,11 +17,14 @@ all:
 	cp stubs/inpout32/eeprom.hex c:/eeprom.hex
 
 # Installs DimWake where the utility restarts it, under the name that the utility looks for.
+# A DimWake that runs keeps its files: each is unlinked before it is copied, but for the mono
+# copy, left as it is while the same, since the utility finds DimWake by that file's name.
 install: all
 	mkdir -p "$(DIMWAKE_HOME)"
-	cp $(OUT_DIMWAKE)/* "$(DIMWAKE_HOME)"
-	cp "$$(readlink -f "$$(which mono)")" "$(DIMWAKE_HOME)/dimwake"
-	cp 001_DimWake/dimwake.sh "$(DIMWAKE_HOME)/dimwake.exe"
+	cp --remove-destination $(OUT_DIMWAKE)/* "$(DIMWAKE_HOME)"
+	mono="$$(readlink -f "$$(which mono)")"; cmp -s "$$mono" "$(DIMWAKE_HOME)/dimwake" || \
+		cp "$$mono" "$(DIMWAKE_HOME)/dimwake"
+	cp --remove-destination 001_DimWake/dimwake.sh "$(DIMWAKE_HOME)/dimwake.exe"
 
 test: install
 	rm -f $(CURDIR)/$(OUT_TESTS)/reader.state
