@@ -195,6 +195,21 @@ Public Class UtilityTests
     End Sub
 
     <Test>
+    Public Sub OnScreenKeyboardTypesTheUnshiftedLayoutAfterShiftInAnEarlierEdit()
+        Click(1, Main.Normal)
+        Click(2, Main.btnMsrDataPreamble)
+        Key(39).PerformClick() ' Shift
+        Key(40).PerformClick() ' z
+        Key(38).PerformClick() ' Done
+        Click(2, Main.btnTrackSeparator)
+        Assert.That(Key(1).Text & Key(14).Text, [Is].EqualTo("1Q"))
+        Key(1).PerformClick()
+        Key(14).PerformClick()
+        Key(38).PerformClick()
+        Assert.That(Main.MsrDataPreamble.Text & Main.TrackSeparator.Text, [Is].EqualTo("z1Q"))
+    End Sub
+
+    <Test>
     Public Sub ClearAllOkAndTheTabsShowTheirButtons()
         Click(1, Main.Normal)
         Click(2, Main.btnClearAll)

@@ -433,6 +433,7 @@ Public Class Form2
 
         End If
         ControlButtonFlag = False
+        ShiftFlag = False
         For x = bi To 0 Step -1
             Select Case x
                 Case 13
