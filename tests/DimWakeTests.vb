@@ -45,20 +45,30 @@ Public Class DimWakeTests
     Public Sub UtilityClosesDimWakeAndRestartsItOnExit()
         Dim dimwake = Run(Installed)
         Threading.Thread.Sleep(2500)
-        Dim utility = Run("mono", Path.Combine(Root, "002_J2225ConfigurationUtility/src/bin/Debug/net48/J2225ConfigurationUtility.exe"))
+        AssertWakes("mousemove 30 30")
+        Using state = IO.File.OpenWrite(Environment.GetEnvironmentVariable("INPOUT32_STATE"))
+            state.Position = &H20000 + 156
+            state.WriteByte(132)
+        End Using
+        ' Under a mono named after it, each copy of the utility finds the others by that name.
+        Dim named = Path.Combine(Path.GetTempPath(), "J2225ConfigurationUtility")
+        Run("cp", "--remove-destination", "/usr/bin/mono", named).WaitForExit()
+        Dim program = Path.Combine(Root, "002_J2225ConfigurationUtility/src/bin/Debug/net48/J2225ConfigurationUtility.exe")
+        Dim utility = Run(named, program)
         Try
             Xdo("search", "--sync", "--name", "Configuration Utility")
             Threading.Thread.Sleep(1500)
             Assert.That(dimwake.HasExited, [Is].True, "closed at start")
-            Dim stored = Device()(&H20000 + 156)
+            Assert.That(Run(named, program).WaitForExit(10000), [Is].True, "a second copy ends")
+            Assert.That(Device()(&H20000 + 156), [Is].EqualTo(132), "the second copy leaves the reader alone")
             Xdo("mousemove", "802", "594", "click", "1") ' Exit
             Assert.That(utility.WaitForExit(10000), [Is].True)
-            Assert.That(Device()(&H20000 + 156), [Is].EqualTo(stored - 2), "one start taken off the doubled DC count")
+            Assert.That({Device()(&H20000 + 156), Device()(&H20000 + 157)}, [Is].EqualTo({130, 0}), "one start taken off the doubled DC count")
             Threading.Thread.Sleep(2500)
             AssertWakes("mousemove 40 40")
         Finally
             Run("pkill", "-f", "DimWake.exe").WaitForExit()
-            If Not utility.HasExited Then utility.Kill()
+            Run("pkill", "-f", "J2225ConfigurationUtility.exe").WaitForExit()
         End Try
     End Sub
 End Class

@@ -101,6 +101,8 @@ Public Class UtilityTests
         Main.Keyboard.SelectedIndex = 2
         Main.iButtonKeyboardData.Checked = True
         Main.MsrDataPreamble.Text = "^BAB"
+        Main.Track1Preamble.Text = "ABCDEFGHIJK"
+        Main.Track1Postamble.Text = "^1^"
         Dim messages = CountMessages()
         Click(1, Main.SaveToMSR)
         Assert.That(messages(), [Is].EqualTo(0), "verify errors")
@@ -116,6 +118,10 @@ Public Class UtilityTests
         Assert.That(Main.Delay.SelectedIndex, [Is].EqualTo(7))
         Assert.That(Main.Keyboard.SelectedIndex, [Is].EqualTo(2))
         Assert.That(Main.MsrDataPreamble.Text, [Is].EqualTo("^BAB"))
+        Assert.That(Main.Track1Preamble.Text & Main.Track1Postamble.Text, [Is].EqualTo("ABCDEFGHIJ^1^"), "the first 10 bytes, carets kept as they are")
+        SetEeprom(9, 255)
+        Click(1, Main.LoadFromMSR)
+        Assert.That(Main.Delay.SelectedIndex = 0 And Main.Enabled, [Is].True, "an erased delay byte loads as None")
     End Sub
 
     <Test>
@@ -253,13 +259,13 @@ Public Class UtilityTests
     <Test>
     Public Sub FileThatEndsAfterTheTerminatorLoads()
         Dim file = Path.Combine(Path.GetTempPath(), "settings-old.txt")
-        IO.File.WriteAllLines(file, {"emulation=normal", "errbeep=yes", "beep=no", "sendlrc=no", "sendsentinels=yes",
+        IO.File.WriteAllLines(file, {"errbeep=no", "beep=no", "emulation=normal", "sendlrc=no", "sendsentinels=yes",
             "track1enable=yes", "track2enable=no", "track3enable=yes", "delay=4", "^B", "", "", "", "", "", "", "", "", "^C", "end"})
         Click(1, Main.OPOS)
         Main.iButtonPreamble.Text = ""
         ChooseFile(file)
         Click(1, Main.LoadFromFile)
-        Assert.That(Main.Normal.Checked And Main.BeepOff.Checked And Not Main.Track2.Checked, [Is].True)
+        Assert.That(Main.Normal.Checked And Main.BeepOff.Checked And Main.ErrBeepOff.Checked And Not Main.Track2.Checked, [Is].True)
         Assert.That(Main.Delay.SelectedIndex, [Is].EqualTo(4))
         Assert.That(Main.MsrDataPreamble.Text & Main.EndofDataTerminator.Text, [Is].EqualTo("^B^C"))
         Assert.That(Main.iButtonPreamble.Text, [Is].EqualTo("||||||"))
@@ -282,6 +288,9 @@ Public Class UtilityTests
         Assert.That(messages(), [Is].EqualTo(0), "verify errors")
         Assert.That(Main.Label1.Text, [Is].EqualTo("Firmware v1.0"))
         Assert.That(Main.Enabled, [Is].True)
+        IO.File.WriteAllLines(file, {":020000000C945E", ":100080004669726D776172652076312E310000000E"})
+        Click(3, Main.Button1)
+        Assert.That(Main.Label1.Text, [Is].EqualTo("Firmware v1.1"), "a file without the end record")
     End Sub
 
     <Test>
@@ -310,6 +319,15 @@ Public Class UtilityTests
         Assert.That(Eeprom(143), [Is].EqualTo(10))
         Assert.That(Eeprom(150), [Is].EqualTo(12))
         Assert.That(Main.Enabled, [Is].True)
+        Dim image = Path.Combine(Root, "c:", "eeprom.hex")
+        Try
+            IO.File.WriteAllLines(image, Array.FindAll(IO.File.ReadAllLines(image), Function(l) l <> ":00000001FF"))
+            SetEeprom(143, 1)
+            Click(4, Main.Button10)
+            Assert.That(Eeprom(143), [Is].EqualTo(10), "an image without the end record")
+        Finally
+            IO.File.Copy(Path.Combine(Root, "stubs", "inpout32", "eeprom.hex"), image, True)
+        End Try
     End Sub
 
     <Test>

@@ -6,9 +6,9 @@ Partial Public Class Form1
     Public WithEvents Button6 As System.Windows.Forms.Button
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Closes when another process with this executable's name is already running, so only one
-        ' copy drives the device.
-        If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then Application.Exit()
+        ' Ends at once when another process with this executable's name is already running, so only
+        ' one copy drives the device.
+        If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then End
         CheckForHealth()
         CheckForDimWake()
 
@@ -74,7 +74,7 @@ Partial Public Class Form1
         ' dcp1 = 1.
         dcp = dcp * 2
         dcp2 = dcp And 255           ' get current ms delay from eeprom
-        dcp1 = (dcp / 256) And 255
+        dcp1 = (dcp \ 256) And 255
 
         ResetProgramMode()
 

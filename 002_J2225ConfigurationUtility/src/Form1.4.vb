@@ -228,11 +228,11 @@ Partial Public Class Form1
         Do
 
             indata = infile.ReadLine()
-            iindex = indata.IndexOf("=")
+            iindex = Math.Max(indata.IndexOf("="), 0)
 
             ' IndexOf is 0-based and Mid is 1-based, so the key is the first iindex characters and
             ' the value starts at iindex + 2. Example: "beep=yes" gives iindex 4, key "beep",
-            ' value "yes".
+            ' value "yes". A line without "=" gives an empty key and is skipped.
             msg1 = Mid(indata, 1, iindex)
 
             Select Case msg1
@@ -251,14 +251,17 @@ Partial Public Class Form1
                     End If
 
                 ' Changing the emulation fires the mode handler, which resets beeps, tracks, delay
-                ' and all text fields to that mode's defaults. The text fields are read again
-                ' after this loop.
+                ' and all text fields to that mode's defaults. Beeps read from earlier lines are
+                ' put back; the text fields are read again after this loop.
                 Case "emulation"
+                    Dim beepwasoff As Boolean = BeepOff.Checked, errbeepwasoff As Boolean = ErrBeepOff.Checked
                     If Mid(indata, iindex + 2) = "normal" Then
                         Normal.Checked = True
                     Else
                         OPOS.Checked = True
                     End If
+                    If beepwasoff Then BeepOff.Checked = True
+                    If errbeepwasoff Then ErrBeepOff.Checked = True
 
                 Case "sendlrc"
                     ' Any value other than "no" turns LRC on, while the other flags need "yes" to
@@ -535,7 +538,7 @@ Partial Public Class Form1
             address += 1  ' EEp location
         Next
         For Each line As String In iArray2
-            ' Always writes all 10 bytes, which relies on ConvertControl returning exactly 10
+            ' Always writes 10 bytes, which relies on ConvertControl returning at least 10
             ' characters.
             For b As Byte = 1 To 10
                 WriteEEprom(Asc(Mid(line, b, 1)), address)
@@ -619,7 +622,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Converts caret notation to control characters and pads the result to exactly 10 characters
+    ''' Converts caret notation to control characters and pads the result to at least 10 characters
     ''' with Chr(255), so each field fills one fixed 10-byte block in the reader's memory. Example:
     ''' "^Q^R^S^T" becomes Chr(17), Chr(18), Chr(19), Chr(20) followed by six Chr(255); an empty
     ''' field becomes ten Chr(255).
@@ -631,9 +634,9 @@ Partial Public Class Form1
         Dim temp As Integer
 
         For a As Byte = 1 To data.Length
-            If Mid(data, a, 1) = "^" Then
+            If Mid(data, a, 1) = "^" AndAlso Mid(data, a + 1, 1) >= "@" Then
                 ' The character after "^" maps to its code minus 64, so "^M" gives 13 and "^["
-                ' gives 27.
+                ' gives 27. A "^" at the end or before a character below "@" is kept as it is.
                 temp = Asc(Mid(data, a + 1, 1)) - 64
                 tempstr += Chr(temp)
                 ' Skips the character just consumed after the caret so it is not copied again.
@@ -648,8 +651,9 @@ Partial Public Class Form1
         Next
 
 
-        ' Shorter results are filled up to 10 characters with the 255 filler built above.
-        If tempstr.Length <> 10 Then
+        ' Shorter results are filled up to 10 characters with the 255 filler built above. Longer
+        ' ones are returned whole, and only their first 10 characters are written.
+        If tempstr.Length < 10 Then
             tempstr += Mid(tempstr2, 1, 10 - tempstr.Length)
         End If
         Return tempstr

@@ -65,8 +65,13 @@ Partial Public Class Form1
             Track3.Checked = False
         End If
 
-        ' The byte at address 9 is used directly as the list index.
-        Delay.SelectedIndex = ReadEEProm(ead, 1)
+        ' The byte at address 9 is used directly as the list index. A value outside the list, such
+        ' as an erased 255, selects "None".
+        Try
+            Delay.SelectedIndex = ReadEEProm(ead, 1)
+        Catch
+            Delay.SelectedIndex = 0
+        End Try
 
         MsrDataPreamble.Text = GetEEPromString()
         MsrDataPostamble.Text = GetEEPromString()
@@ -119,10 +124,10 @@ Partial Public Class Form1
         DCpowercycles >>= 1
 
         PowerUps = ReadEEProm(152, 1)
-        PowerUps <<= (8 + ReadEEProm(153, 1)) And 15
+        PowerUps += CUShort(ReadEEProm(153, 1)) << 8
 
         PowerDowns = ReadEEProm(154, 1)
-        PowerDowns <<= (8 + ReadEEProm(155, 1)) And 15
+        PowerDowns += CUShort(ReadEEProm(155, 1)) << 8
 
         Label3.Text = "Power-On Hours = " & HourCount
         Label11.Text = "Power Cycles = " & DCpowercycles

@@ -473,8 +473,8 @@ Public Class Form2
             If ButtonNumber = 1 Or ButtonNumber = 2 Then
                 Select Case x
                     Case 0, 11, 14 To 35, 37, 39, 40, 41, 42 To 46, 49 To 51, 53
-                    Case Else
                         Me.Controls(Math.Abs(x - bi)).Enabled = False
+                    Case Else
 
                 End Select
             End If
@@ -517,9 +517,9 @@ Public Class Form2
             Me.Controls(Math.Abs(x - bi)).Enabled = True
             If ButtonNumber = 0 Then
                 Select Case x
-                    Case 0, 5, 14 To 35, 36, 37, 40, 41, 42 To 46, 49, 51, 53
-                    Case Else
+                    Case 0, 5, 14 To 35, 40, 41, 42 To 46, 49, 51, 53
                         Me.Controls(Math.Abs(x - bi)).Enabled = False
+                    Case Else
                 End Select
             End If
 
@@ -611,12 +611,13 @@ Public Class Form2
         Dim i As Byte, j As Byte
 
         i = 0
-        ' Caret codes count as one byte each because every "^" is skipped: "^M^JAB" counts 4. A
-        ' function key inserted from the combo box, such as "{F10}", counts 5.
+        ' A "^" and the character after it count as one byte, so "^M^JAB" counts 4 and "^^"
+        ' counts 1. A function key inserted from the combo box, such as "{F10}", counts 5.
         For j = 1 To tb1.TextLength
-            If Mid(tb1.Text, j, 1) <> "^" Then
-                i = i + 1
+            If Mid(tb1.Text, j, 1) = "^" Then
+                j = j + 1
             End If
+            i = i + 1
         Next
         ' On failure the text is kept and the dialog stays open so the entry can be shortened.
         If i > 10 Then 'Number of allowed bytes=10

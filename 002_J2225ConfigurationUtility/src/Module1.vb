@@ -45,10 +45,10 @@ Module Module1
         Dim sr As New System.IO.StreamReader(FileName)
         ProgramData.Clear()
         Filedata.Clear()
-        Do
+        Do Until sr.EndOfStream
             linedata = sr.ReadLine
             ' The end-of-file record is found by its type and checksum text "01FF". Lines after it
-            ' are ignored.
+            ' are ignored; a file without it is read to its end.
             If Mid$(linedata, 8, 4) = "01FF" Then Exit Do
             ' Extended address records are sent to the device as they are read and are not stored,
             ' so they do not move offset below.

@@ -14,7 +14,7 @@ Module Module3
         Dim sr As New System.IO.StreamReader(FileName)
         ProgramData.Clear()
         EEPromData.Clear()
-        Do
+        Do Until sr.EndOfStream
             linedata = sr.ReadLine
             If Mid$(linedata, 8, 4) = "01FF" Then Exit Do
             ProgramData.Add(linedata)
