@@ -183,7 +183,7 @@ Partial Public Class Form1
         ead += 1
         Return back
     End Function
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Checked before entering program mode, so an empty path leaves the device untouched.
         If TextBox1.Text = "" Then
             MsgBox("Please select a file.")

@@ -140,11 +140,11 @@ Partial Public Class Form1
         ShowEdit(12, EndofDataTerminator.Text, True, "End of Data Terminator")
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ShowEdit(13, iButtonPreamble.Text, True, "iButton Preamble")
     End Sub
 
-    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ShowEdit(14, iButtonPostamble.Text, True, "iButton Postamble")
     End Sub
 

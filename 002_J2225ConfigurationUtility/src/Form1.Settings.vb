@@ -53,7 +53,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Button4_Click(Nothing, Nothing)
+        ExitProgram_Click(Nothing, Nothing)
     End Sub
 
     ''' <summary>
@@ -114,7 +114,7 @@ Partial Public Class Form1
         CheckEsc(e.KeyChar)
     End Sub
 
-    Private Sub Button4r_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Button4.KeyPress
+    Private Sub Button4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Button4.KeyPress
         CheckEsc(e.KeyChar)
     End Sub
     ''' <summary>
@@ -181,7 +181,7 @@ Partial Public Class Form1
     ''' Also runs on form closing. It writes dcp1 and dcp2 to addresses 157 and 156, starts the
     ''' enabled helper programs, and then End terminates the process.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitProgram.Click
+    Private Sub ExitProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitProgram.Click
         SetProgramMode()
         WriteEEprom(dcp1, 157)
         WriteEEprom(dcp2, 156)
@@ -210,7 +210,7 @@ Partial Public Class Form1
     ''' File layout: first the key=value lines, then the raw text fields in the fixed order used by
     ''' SavetoFile_Click, still in caret notation.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadFromFile.Click
+    Private Sub LoadFromFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadFromFile.Click
 
 
         OpenFileDialog1.FileName = ""

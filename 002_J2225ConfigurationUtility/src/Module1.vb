@@ -485,10 +485,10 @@ Module Module1
 
     Sub CheckForHealth()
         Dim x, y As Long
-        Dim oldalt() As Process
-        oldalt = Process.GetProcessesByName("j2 health controller")
+        Dim running() As Process
+        running = Process.GetProcessesByName("j2 health controller")
         Health = False
-        For Each proc As Process In oldalt
+        For Each proc As Process In running
             Health = True
             proc.Kill()
 
@@ -513,10 +513,10 @@ Module Module1
     ''' DimWake tells the caller whether any process was running.
     ''' </summary>
     Sub CheckForDimWake()
-        Dim oldalt() As Process
-        oldalt = Process.GetProcessesByName("dimwake")
+        Dim running() As Process
+        running = Process.GetProcessesByName("dimwake")
         DimWake = False
-        For Each proc As Process In oldalt
+        For Each proc As Process In running
             DimWake = True
             proc.Kill()
         Next
