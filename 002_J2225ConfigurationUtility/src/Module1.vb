@@ -308,7 +308,7 @@ Module Module1
             Dout = &HFE
             DataPortOutL(Dout)
         Else
-            Dout = &H1
+            Dout = Reset
             DataPortOutH(Dout)
         End If
     End Sub
@@ -317,7 +317,7 @@ Module Module1
             Dout = &HFD
             DataPortOutL(Dout)
         Else
-            Dout = &H2
+            Dout = SCK
             DataPortOutH(Dout)
         End If
     End Sub
@@ -326,7 +326,7 @@ Module Module1
             Dout = &HF7
             DataPortOutL(Dout)
         Else
-            Dout = &H8
+            Dout = MOSI
             DataPortOutH(Dout)
         End If
     End Sub
@@ -412,7 +412,7 @@ Module Module1
             If (good / 2) = Int(good / 2) Then
                 Progdata = Sendtoatmelx(&H20, haddress, laddress, 0, "r")
                 If fd <> Progdata Then
-                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(Progdata) + "h" + "     address = " + Hex(address) + "h", 1)) = 2 Then
+                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(Progdata) + "h" + "     address = " + Hex(address) + "h", MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
                         ResetProgramMode()
                         Form1.Panel1.Hide()
                         FlagCancel = True
@@ -425,7 +425,7 @@ Module Module1
             Else
                 paddress = Sendtoatmelx(&H28, haddress, laddress, 0, "r")
                 If fd <> paddress Then
-                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(paddress) + "h" + "     address = " + Hex(address) + "h", 1)) = 2 Then
+                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(paddress) + "h" + "     address = " + Hex(address) + "h", MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
                         ResetProgramMode()
                         Form1.Panel1.Hide()
                         FlagCancel = True

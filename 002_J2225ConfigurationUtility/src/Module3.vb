@@ -100,7 +100,7 @@ Module Module3
             haddress = Math.Round((address And &H300) / &H100)
             progdata = Sendtoatmelx(&HA0, haddress, laddress, 0, "r")
             If data <> progdata Then
-                If (MsgBox("Verify ERROR EEprom good = " + Hex(data) + "  bad = " + Hex(progdata) + "     address = " + Hex(address), 1)) = 2 Then
+                If (MsgBox("Verify ERROR EEprom good = " + Hex(data) + "  bad = " + Hex(progdata) + "     address = " + Hex(address), MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
                     ResetProgramMode()
                     Form1.Panel1.Hide()
                     FlagCancel = True
