@@ -47,26 +47,26 @@ Module Module1
     ''' sequence.
     ''' </summary>
     Private Sub WakeUP()
-        Outp(addr, (7 Or &H80))
-        Outp(addr, (7 Or &H80))
+        Outp(addr, &H87)
+        Outp(addr, &H87)
         Outp(addr, 7)
 
         Outp(dataport, 8)
 
 
-        Outp(addr, (&H64 Or &H80))
+        Outp(addr, &HE4)
         Din = Inp(dataport)
         ' Keeps the high four bits and sets the low four to 4, e.g. &HA3 becomes &HA4.
         Outp(dataport, (Inp(dataport) And 240) Or 4)
 
-        Outp(addr, (&H65 Or &H80))
-        Outp(dataport, (15 Or 16))
+        Outp(addr, &HE5)
+        Outp(dataport, &H1F)
 
         ' Each test reads the port again, so the two branches may see different values.
-        If (Inp(dataport) And 1) = FALSE Then
-            Outp(addr, (42 Or &H80))
-        ElseIf ((Inp(dataport) And 4) = FALSE) Then
-            SendSck(FALSE)
+        If (Inp(dataport) And Reset) = 0 Then
+            Outp(addr, &HAA)
+        ElseIf (Inp(dataport) And MISO) = 0 Then
+            SendSck(0)
             SendSck(1)
         End If
     End Sub
@@ -85,11 +85,11 @@ Module Module1
     End Sub
     Public Sub SendSck(ByVal data As Byte)
         If (data = 0) Then
-            ' Gives &HFD, so the AND clears only the 2 bit.
-            Dout = (2 Xor &HFF) Or 240
+            ' Gives &HFD, so the AND clears only the SCK bit.
+            Dout = SCK Xor &HFF
             DataPortOutL(Dout)
         Else
-            Dout = 2
+            Dout = SCK
             DataPortOutH(Dout)
         End If
     End Sub
