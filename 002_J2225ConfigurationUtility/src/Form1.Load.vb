@@ -66,7 +66,7 @@ Partial Public Class Form1
         dcp2 = ReadEEProm(156, 1) ' Read low byte
         ' Joins the two bytes and halves the result. For example, high 1 and low 44 give 300 / 2 =
         ' 150. An odd sum is rounded to even on conversion, so 301 also gives 150.
-        Dim dcp As UInt16 = ((CInt(dcp1 * 256) + dcp2) / 2) 'high byte * 256 (or high bit shifted left 8 times) + low byte
+        Dim dcp As UInt16 = ((dcp1 * 256 + dcp2) / 2) 'high byte * 256 (or high bit shifted left 8 times) + low byte
         ' If the stored value is 0 or 1, dcp is 0 here and the subtraction throws an
         ' OverflowException, because UInt16 cannot go below zero.
         dcp -= 1

@@ -38,9 +38,9 @@ Module Module1
     ''' data from 10. Checksums are not checked.
     ''' </summary>
     Public Sub GetFileData(ByVal FileName As String)
-        Dim ProgramData As New ArrayList, baseaddress As UInt16, linedata, AddData As String, AddChecksum As String
+        Dim ProgramData As New ArrayList, linedata, AddData As String
         Dim NumBytes As Integer, offset As Decimal, i, j As Integer
-        Dim NumBin As Decimal, AddBin As String
+        Dim NumBin As Decimal
         offset = 0
         Dim sr As New System.IO.StreamReader(FileName)
         ProgramData.Clear()
@@ -112,8 +112,8 @@ Module Module1
     ''' page of &amp;H20 words is committed once full.
     ''' </summary>
     Sub Program()
-        Dim index As Integer = 0, data As Byte, x2 As Integer, pagebuffer(31) As Byte
-        Dim bprog As Byte = 0, count As Integer = 0, data1 As Byte = 0, data2 As Byte = 0
+        Dim index As Integer = 0, data As Byte
+        Dim bprog As Byte = 0, count As Integer = 0
         Form1.Label2.Text = "Writing Flash Memory"
         Form1.Panel1.Show()
         Application.DoEvents()
@@ -124,13 +124,11 @@ Module Module1
             ' byte, so a page holds 64 bytes.
             If (count / 2) = Int(count / 2) Then
                 'even bytes
-                data2 = data
-                Sendtoatmelx(&H40, 0, bprog, data2, "n")
+                Sendtoatmelx(&H40, 0, bprog, data, "n")
                 count += 1
                 Form1.ProgressBar1.Value = count
             Else
-                data1 = data
-                Sendtoatmelx(&H48, 0, bprog, data1, "n")
+                Sendtoatmelx(&H48, 0, bprog, data, "n")
                 index += 1
                 bprog += 1
                 count += 1
@@ -163,12 +161,9 @@ Module Module1
     ''' blocks in PollRdy.
     ''' </summary>
     Private Sub WriteProgramMemoryPage(ByVal Address As Integer)
-        Dim Adh As Integer, Adl As Integer, b1, b2 As Byte
-        Dim FirstByte As Byte, DataOut As Byte, x3 As Integer
-        Adh = Math.Round((Address And &HFF00) / &H100)
-        b1 = Adh
-        x3 = Address And &HE0
-        b2 = x3
+        Dim b1, b2 As Byte
+        b1 = (Address And &HFF00) / &H100
+        b2 = Address And &HE0
         Sendtoatmelx(&H4C, b1, b2, 0, "n")
         PollRdy()
     End Sub
@@ -196,11 +191,10 @@ Module Module1
     ''' other value, "n" and "r" included, returns the reply to the fourth.
     ''' </summary>
     Function Sendtoatmelx(ByVal byte1 As Byte, ByVal byte2 As Byte, ByVal byte3 As Byte, ByVal byte4 As Byte, ByVal rbyte As String) As Byte
-        Dim rdata As Byte = 0, ok As Byte
-        Rbyte1 = (WriteByte(byte1))
-        Rbyte2 = (WriteByte(byte2))
-        Rbyte3 = (WriteByte(byte3))
-        Rbyte4 = (WriteByte(byte4))
+        Rbyte1 = WriteByte(byte1)
+        Rbyte2 = WriteByte(byte2)
+        Rbyte3 = WriteByte(byte3)
+        Rbyte4 = WriteByte(byte4)
         If rbyte = "p" Then
             Return Rbyte3
         Else
@@ -380,10 +374,10 @@ Module Module1
     ''' Only the first data byte of the record is used. For example, ":020000021000EC" sends 16.
     ''' </summary>
     Sub LoadExtendedAddress(ByVal data As String)
-        Dim ExtAddBin, ExtAdd As String, n As Short
+        Dim ExtAddBin, ExtAdd As String
         ExtAddBin = StringToBinary(Mid$(data, 10, 2))
         ExtAdd = BinarytoDecimal(ExtAddBin)
-        n = Sendtoatmelx(&H4D, 0, ExtAdd, 0, "n")
+        Sendtoatmelx(&H4D, 0, ExtAdd, 0, "n")
 
     End Sub
 
@@ -397,18 +391,15 @@ Module Module1
     ''' sets FlagCancel. OK continues.
     ''' </summary>
     Sub Verify()
-        Dim delayloop As Integer, x1, x2 As Integer
-        Dim low, high As Byte, good As Integer = 0, bad As Integer = 0
-        Dim address As Integer = 0, prog As Byte, paddress As Byte, fd As Integer
+        Dim good As Integer = 0
+        Dim address As Integer = 0, fd As Integer
         Dim laddress As Byte = 0, haddress As Byte = 0, Progdata As Byte
-        Dim delay1, delay2, y As Integer
-        x1 = 0
         Form1.ProgressBar1.Value = 0
         Form1.Label2.Text = "Verifying Flash Memory"
         Application.DoEvents()
         For Each fd In Filedata
             laddress = (address And &HFF)
-            haddress = Math.Round((address And &HFF00) / &H100)
+            haddress = (address And &HFF00) / &H100
             If (good / 2) = Int(good / 2) Then
                 Progdata = Sendtoatmelx(&H20, haddress, laddress, 0, "r")
                 If fd <> Progdata Then
@@ -423,9 +414,9 @@ Module Module1
                 good += 1
                 Form1.ProgressBar1.Value = good
             Else
-                paddress = Sendtoatmelx(&H28, haddress, laddress, 0, "r")
-                If fd <> paddress Then
-                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(paddress) + "h" + "     address = " + Hex(address) + "h", MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
+                Progdata = Sendtoatmelx(&H28, haddress, laddress, 0, "r")
+                If fd <> Progdata Then
+                    If (MsgBox("Verify ERROR good = " + Hex(fd) + "h  bad = " + Hex(Progdata) + "h" + "     address = " + Hex(address) + "h", MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
                         ResetProgramMode()
                         Form1.Panel1.Hide()
                         FlagCancel = True

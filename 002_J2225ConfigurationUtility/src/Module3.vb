@@ -9,7 +9,7 @@ Module Module3
     ''' </summary>
     Public Sub GetEEpromData(ByVal FileName As String)
         Dim ProgramData As New ArrayList, linedata, AddData As String
-        Dim NumBytes As Integer, index, j As Integer
+        Dim NumBytes As Integer, j As Integer
 
         Dim sr As New System.IO.StreamReader(FileName)
         ProgramData.Clear()
@@ -38,7 +38,7 @@ Module Module3
     ''' </summary>
     Sub ProgramEEProm()
 
-        Dim index As Integer = 0, value As Integer, data As Byte
+        Dim index As Integer = 0, data As Byte
         Dim bprog As Byte = 0, count As Integer = 0
         Form1.Label2.Text = "Writing EEprom Memory"
         Application.DoEvents()
@@ -70,10 +70,8 @@ Module Module3
     ''' example, &amp;H107 is sent as 1 and &amp;H04.
     ''' </summary>
     Private Sub WriteEEpromMemoryPage(ByVal Address As Integer)
-        Dim Adh As Integer, Adl As Integer, b1, b2 As Byte
-        Dim FirstByte As Byte, DataOut As Byte
-        Adh = Math.Round((Address And &H300) / &H100)
-        b1 = Adh
+        Dim b1, b2 As Byte
+        b1 = (Address And &H300) / &H100
         b2 = Address And &HFC
         Sendtoatmelx(&HC2, b1, b2, 0, "n")
         PollRdy()
@@ -86,18 +84,15 @@ Module Module3
     ''' compared.
     ''' </summary>
     Public Sub VerifyEEProm()
-        Dim delayloop As Integer, x1, x2 As Integer
-        Dim low, high As Byte, good As Integer = 0, bad As Integer = 0
-        Dim address As Integer = 0, Prog As Byte, data As Integer
+        Dim good As Integer = 0
+        Dim address As Integer = 0, data As Integer
         Dim laddress As Byte = 0, haddress As Byte = 0, progdata As Byte
-        Dim delay1, delay2, y As Integer, [type] As Byte
-        x1 = 0
         Form1.ProgressBar1.Value = 0
         Form1.Label2.Text = "Verifying EEprom Memory"
         For Each data In EEPromData
 
             laddress = (address And &HFF)
-            haddress = Math.Round((address And &H300) / &H100)
+            haddress = (address And &H300) / &H100
             progdata = Sendtoatmelx(&HA0, haddress, laddress, 0, "r")
             If data <> progdata Then
                 If (MsgBox("Verify ERROR EEprom good = " + Hex(data) + "  bad = " + Hex(progdata) + "     address = " + Hex(address), MsgBoxStyle.OkCancel)) = MsgBoxResult.Cancel Then
