@@ -1,6 +1,6 @@
 # Builds both programs, their stand-ins and the tests: make; runs the tests: make test.
-OUT_DIMWAKE = 001_DimWake/src/bin/Debug/net48
-OUT_UTILITY = 002_J2225ConfigurationUtility/src/bin/Debug/net48
+OUT_DIMWAKE = DimWake/src/bin/Debug/net48
+OUT_UTILITY = J2225ConfigurationUtility/src/bin/Debug/net48
 OUT_TESTS = tests/bin/Debug/net48
 # Where the utility restarts DimWake on exit (c:\program files\j2 retail systems\dimwake\
 # dimwake.exe): Mono starts a process from that path without its drive letter.
@@ -24,7 +24,7 @@ install: all
 	cp --remove-destination $(OUT_DIMWAKE)/* "$(DIMWAKE_HOME)"
 	mono="$$(readlink -f "$$(which mono)")"; cmp -s "$$mono" "$(DIMWAKE_HOME)/dimwake" || \
 		cp "$$mono" "$(DIMWAKE_HOME)/dimwake"
-	cp --remove-destination 001_DimWake/dimwake.sh "$(DIMWAKE_HOME)/dimwake.exe"
+	cp --remove-destination DimWake/dimwake.sh "$(DIMWAKE_HOME)/dimwake.exe"
 
 test: install
 	rm -f $(CURDIR)/$(OUT_TESTS)/reader.state

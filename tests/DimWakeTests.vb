@@ -53,7 +53,7 @@ Public Class DimWakeTests
         ' Under a mono named after it, each copy of the utility finds the others by that name.
         Dim named = Path.Combine(Path.GetTempPath(), "J2225ConfigurationUtility")
         Run("cp", "--remove-destination", "/usr/bin/mono", named).WaitForExit()
-        Dim program = Path.Combine(Root, "002_J2225ConfigurationUtility/src/bin/Debug/net48/J2225ConfigurationUtility.exe")
+        Dim program = Path.Combine(Root, "J2225ConfigurationUtility/src/bin/Debug/net48/J2225ConfigurationUtility.exe")
         Dim utility = Run(named, program)
         Try
             Xdo("search", "--sync", "--name", "Configuration Utility")
